@@ -8,6 +8,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()> _
 Public Class emr_dischargediagnosis_aspx
     Inherits Global.EMR_DischargeDiagnosis
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
@@ -1344,6 +1345,7 @@ Public Class emr_dischargediagnosis_aspx
     <DebuggerNonUserCode()> _
     Private Sub __BuildControlTree(ByVal __ctrl As emr_dischargediagnosis_aspx)
         Me.InitializeCulture()
+        __ctrl.EnableEventValidation = False
         Dim __ctrl1 As HtmlForm = Me.__BuildControlDiagnosis()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
         __parser.AddParsedSubObject(__ctrl1)
