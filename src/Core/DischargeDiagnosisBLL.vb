@@ -40,7 +40,7 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' <summary>VisitDate: the date of the admission's last in-patient consultation.</summary>
         Public Function GetIPDiagnosis(ByVal IPNo As String, ByVal PtNo As String, ByVal DoCode As String) As IPConsultDto
             Dim iDto As New IPConsultDto
-            iDto.VisitDate = If(DataAccess.Scalar("SELECT max(visit_date) FROM consultations WHERE ip_no = @ip", "ip", IPNo), Nothing)
+            iDto.VisitDate = If(DataAccess.Scalar("SELECT visit_date FROM consultations WHERE ip_no = @ip ORDER BY visit_date DESC LIMIT 1", "ip", IPNo), Nothing)
             Return iDto
         End Function
 
