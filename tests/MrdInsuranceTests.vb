@@ -17,6 +17,7 @@ Public Class MrdInsuranceTests
         Dim b As Browser = Open(id, Mrd & "&Showall=Y")
         Assert.Contains("value=""Save[Alt+S]""", b.Html)
         Assert.Contains("$('#divtitle').html('Diagnosis');", b.Html)
+        Assert.Contains("if ('MRDDiagnosis' == ""MRDDiagnosis"") {", b.Html)
         Assert.Contains("$('#btnPrev,#btnSkip,#trsenior').addClass('MRDVF');", b.Html)
         Assert.True(b.Fields().ContainsKey("chkDispAll"))
         Assert.False(Open(id, Mrd).Fields().ContainsKey("chkDispAll"))
