@@ -22,12 +22,16 @@ Namespace Cylaza.Mediware.CAS.Core
             ScriptManager.RegisterClientScriptBlock(page, page.GetType, DateTime.Now.ToString("yyyyMMddHHmmss") & Rnd(1500), Script, True)
         End Sub
 
+        Private Shared ReadOnly LogLock As New Object
+
         ''' <summary>Appends a dated line to the day's log file in the folder of the "LogFolder" setting.</summary>
         Public Sub AddToLogFile(ByVal message As String, ByVal ex As Exception, ByVal source As String, ByVal detail As String)
             Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("LogFolder"))
             Directory.CreateDirectory(folder)
-            File.AppendAllText(Path.Combine(folder, "Log_" & DateTime.Now.ToString("yyyyMMdd") & ".txt"),
-                DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & If(ex Is Nothing, "", " " & ex.ToString()) & Environment.NewLine)
+            SyncLock LogLock ' requests running at once append to the same file
+                File.AppendAllText(Path.Combine(folder, "Log_" & DateTime.Now.ToString("yyyyMMdd") & ".txt"),
+                    DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & If(ex Is Nothing, "", " " & ex.ToString()) & Environment.NewLine)
+            End SyncLock
         End Sub
 
         ''' <summary>Parses value exactly in format (invariant culture); False when it does not parse.</summary>
