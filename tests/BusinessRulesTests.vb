@@ -125,7 +125,7 @@ Public Class BusinessRulesTests
     Public Sub LogTakesLinesFromRequestsRunningAtOnce()
         Dim marker As String = Db.NewId()
         Threading.Tasks.Parallel.For(0, 40, Sub(i) Call New GenFunction().AddToLogFile(marker, Nothing, "", ""))
-        Dim logs As String() = IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../run/log"))
+        Dim logs As String() = IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Configuration.ConfigurationManager.AppSettings("LogFolder")))
         Assert.Equal(40, logs.Sum(Function(f) IO.File.ReadAllLines(f).Count(Function(l) l.EndsWith(marker))))
     End Sub
 
