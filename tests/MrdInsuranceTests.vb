@@ -58,7 +58,7 @@ Public Class MrdInsuranceTests
     Public Sub InsuranceComplaintsAndDiagnosesAreKeptApartFromTheDoctors()
         Dim id As String = Db.Admission()
         Db.Consultation(id, True, "J18.9", "2026-12-02 10:00")
-        Call New Browser().Open(DoctorPageTests.Query(id), "U" & id).Click("btSave")
+        Open(id, "").Click("btSave")
         Dim b As Browser = Open(id, Insurance)
         Assert.Equal("Cough", b.Fields()("txtComplaintsEntry"))
         b.AddRow("I10", "Hypertension", b.Name("txtPOA"), "Y- Yes", b.Name("hdnPACode"), "Y")
