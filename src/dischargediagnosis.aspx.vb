@@ -163,9 +163,6 @@ Partial Class EMR_DischargeDiagnosis
                 Me.RunScript("$('#SelButtonDiv').show();", True)
             End If
             hidDiagCount.Value = rptItemSelection.Items.Count
-            If txtOtherDiagnosis.Value <> "" And Val(hidDiagCount.Value) = 0 Then
-                hidDiagCount.Value = 1
-            End If
             If intPriCount >= 1 Then
                 CType(rptItemSelection.Controls(rptItemSelection.Controls.Count - 1).Controls(0).FindControl("cmbLevel"), HtmlControls.HtmlSelect).SelectedIndex = 1
             End If
@@ -180,6 +177,9 @@ Partial Class EMR_DischargeDiagnosis
                 txtOtherDiagnosis.Value = IIf(IsDBNull(dtDiag.Rows(0).Item("DSC_DIAGNOSIS")), "", dtDiag.Rows(0).Item("DSC_DIAGNOSIS"))
                 TxtSenior.Value = IIf(IsDBNull(dtDiag.Rows(0).Item("DOC_NAME")), "", dtDiag.Rows(0).Item("DOC_NAME"))
                 hidTxtSeniorCode.Value = IIf(IsDBNull(dtDiag.Rows(0).Item("dsc_seniorresident")), "", dtDiag.Rows(0).Item("dsc_seniorresident"))
+            End If
+            If txtOtherDiagnosis.Value <> "" And Val(hidDiagCount.Value) = 0 Then
+                hidDiagCount.Value = 1
             End If
 
             If txtOtherDiagnosis.Value = "" And rptItemSelection.Items.Count = 0 And hdnDataOpToDS.Value = "Y" Then

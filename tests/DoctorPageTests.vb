@@ -79,6 +79,10 @@ Public Class DoctorPageTests
         b = Open(id)
         Assert.Equal("I10,J18.9", b.Codes())
         Assert.Equal("It's mild", b.Fields()("txtOtherDiagnosis"))
+        Dim other As String = Db.Admission()
+        Open(other).Click("btSave", "txtOtherDiagnosis", "Seen")
+        Assert.Contains("ShowSuccess();", Open(other).Click("btSave", "txtOtherDiagnosis", "").Html)
+        Assert.Equal("", Open(other).Fields()("txtOtherDiagnosis"))
     End Sub
 
     Private Const ReadOnlyScript As String = "$('input, select,  textarea,#btnPrev,#btnSkip,#btSave').attr('disabled','disabled');"
