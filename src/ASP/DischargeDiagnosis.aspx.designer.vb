@@ -165,9 +165,9 @@ Public Class emr_dischargediagnosis_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         target.SetDataBoundString(0, System.Convert.ToString(Container.ItemIndex + 1, CultureInfo.CurrentCulture))
-        target.SetDataBoundString(1, System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_DESC"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(2, System.Convert.ToString(IIf(DirectCast(Container.DataItem, Object)("IcdExcluded") = "Y", "<img src='../Img/minus.png' style='float:right' title='Excluded ICD'>", ""), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(3, System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_CODE"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(1, System.Convert.ToString(Container.DataItem("ICD_DESC"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(2, System.Convert.ToString(IIf(Container.DataItem("IcdExcluded") = "Y", "<img src='../Img/minus.png' style='float:right' title='Excluded ICD'>", ""), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(3, System.Convert.ToString(Container.DataItem("ICD_CODE"), CultureInfo.CurrentCulture))
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -250,7 +250,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control13(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputText = CType(sender, HtmlInputText)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(IIf(IsDBNull(DirectCast(Container.DataItem, Object)("PAC_DESCALL")), IIf(Not IsDBNull(DirectCast(Container.DataItem, Object)("PA_CODE")), DirectCast(Container.DataItem, Object)("PA_CODE") & "- " & DirectCast(Container.DataItem, Object)("PAC_DESC").ToString.Substring(0, IIf(DirectCast(Container.DataItem, Object)("PAC_DESC").ToString.IndexOf(" ") > 0, DirectCast(Container.DataItem, Object)("PAC_DESC").ToString.IndexOf(" "), DirectCast(Container.DataItem, Object)("PAC_DESC").ToString.Length)), ""), DirectCast(Container.DataItem, Object)("PAC_DESCALL")), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(IIf(IsDBNull(Container.DataItem("PAC_DESCALL")), IIf(Not IsDBNull(Container.DataItem("PA_CODE")), Container.DataItem("PA_CODE") & "- " & Container.DataItem("PAC_DESC").ToString.Substring(0, IIf(Container.DataItem("PAC_DESC").ToString.IndexOf(" ") > 0, Container.DataItem("PAC_DESC").ToString.IndexOf(" "), Container.DataItem("PAC_DESC").ToString.Length)), ""), Container.DataItem("PAC_DESCALL")), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -267,7 +267,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control14(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("PAC_DESC"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("PAC_DESC"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -284,7 +284,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control15(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("PA_CODE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("PA_CODE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -300,7 +300,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control16(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputCheckBox = CType(sender, HtmlInputCheckBox)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Checked = CBool(IIf(DirectCast(Container.DataItem, Object)("DDC_VERIFY") = "Y", True, False))
+        dataBindingExpressionBuilderTarget.Checked = CBool(IIf(Container.DataItem("DDC_VERIFY") = "Y", True, False))
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -316,7 +316,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control17(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_DESC"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_DESC"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -332,7 +332,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control18(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_CODE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_CODE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -348,7 +348,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control19(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_LEVEL"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_LEVEL"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -364,7 +364,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control20(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_TYPE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_TYPE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -380,7 +380,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control21(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_VERSION"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_VERSION"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -396,7 +396,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control22(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("DGCAT_CODE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("DGCAT_CODE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -412,7 +412,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control23(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("IcdExcluded"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("IcdExcluded"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -433,7 +433,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control24(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As ImageButton = CType(sender, ImageButton)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.CommandArgument = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_CODE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.CommandArgument = System.Convert.ToString(Container.DataItem("ICD_CODE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -903,13 +903,13 @@ Public Class emr_dischargediagnosis_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         target.SetDataBoundString(0, System.Convert.ToString(Container.ItemIndex + 1, CultureInfo.CurrentCulture))
-        target.SetDataBoundString(1, System.Convert.ToString(DirectCast(Container.DataItem, Object)("VSD_DATE"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(2, System.Convert.ToString(DirectCast(Container.DataItem, Object)("DoctorName"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(3, System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_DESC"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(4, System.Convert.ToString(IIf(DirectCast(Container.DataItem, Object)("IcdExcluded") = "Y", "<img src='../Img/minus.png' style='float:right' title='Excluded ICD'>", ""), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(5, System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_CODE"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(6, System.Convert.ToString(IIf(DirectCast(Container.DataItem, Object)("ICD_LEVEL") = 1, "Principal", "Secondary"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(7, System.Convert.ToString(IIf(DirectCast(Container.DataItem, Object)("ICD_TYPE") = 1, "Provisional", "Final"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(1, System.Convert.ToString(Container.DataItem("VSD_DATE"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(2, System.Convert.ToString(Container.DataItem("DoctorName"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(3, System.Convert.ToString(Container.DataItem("ICD_DESC"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(4, System.Convert.ToString(IIf(Container.DataItem("IcdExcluded") = "Y", "<img src='../Img/minus.png' style='float:right' title='Excluded ICD'>", ""), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(5, System.Convert.ToString(Container.DataItem("ICD_CODE"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(6, System.Convert.ToString(IIf(Container.DataItem("ICD_LEVEL") = 1, "Principal", "Secondary"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(7, System.Convert.ToString(IIf(Container.DataItem("ICD_TYPE") = 1, "Provisional", "Final"), CultureInfo.CurrentCulture))
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -925,7 +925,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBind__control49(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-        target.SetDataBoundString(0, System.Convert.ToString(DirectCast(Container.DataItem, Object)("PA_CODE"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, System.Convert.ToString(Container.DataItem("PA_CODE"), CultureInfo.CurrentCulture))
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -941,7 +941,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control50(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_DESC"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_DESC"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -957,7 +957,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control51(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_CODE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_CODE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -973,7 +973,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control52(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_LEVEL"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_LEVEL"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -989,7 +989,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control53(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_TYPE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_TYPE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -1005,7 +1005,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control54(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("ICD_VERSION"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("ICD_VERSION"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
@@ -1021,7 +1021,7 @@ Public Class emr_dischargediagnosis_aspx
     Public Sub __DataBinding__control55(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim dataBindingExpressionBuilderTarget As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(dataBindingExpressionBuilderTarget.BindingContainer, RepeaterItem)
-        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(DirectCast(Container.DataItem, Object)("PA_CODE"), CultureInfo.CurrentCulture)
+        dataBindingExpressionBuilderTarget.Value = System.Convert.ToString(Container.DataItem("PA_CODE"), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()> _
