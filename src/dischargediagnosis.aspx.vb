@@ -108,7 +108,7 @@ Partial Class EMR_DischargeDiagnosis
         Dim dtAdmitdate As DateTime
         Dim dtDischargeDiagnosis As New DataTable
         Dim Moduleno As String = ""
-        Dim dtPtNo As String = ""
+        Dim strPtNo As String = ""
         Dim _dtDischargesummary As New DataTable
         Dim DsSlno As Long = 0
         Dim cBll As New DischargeSummaryBLL
@@ -117,7 +117,7 @@ Partial Class EMR_DischargeDiagnosis
             If gen.ConvertToDate(dtAdmitdate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture), dtSumdate, "dd/MM/yyyy") = False Then
                 Throw New Exception("Invalid Admit Date")
             End If
-            dtPtNo = Request("pt_no").ToString
+            strPtNo = Request("pt_no").ToString
             If Request("CallFrom") = "InsuranceDL" Or Request("CallFrom") = "EclaimDL" Then
                 Moduleno = Request("CallFrom").ToString
             End If
@@ -125,10 +125,9 @@ Partial Class EMR_DischargeDiagnosis
             If _dtDischargesummary.Rows.Count > 0 Then
                 DsSlno = _dtDischargesummary.Rows(0).Item("Ds_Slno")
             End If
-            dtDiag = DiagBll.LoadDiagnosis(Request("IpNo"), Moduleno, dtPtNo, DsSlno)
+            dtDiag = DiagBll.LoadDiagnosis(Request("IpNo"), Moduleno, strPtNo, DsSlno)
             If Request("CallFrom") <> "MRDDiagnosis" Then
                 If dtDiag.Rows.Count <= 0 Then
-                    Dim ipbll As New IPConsultDto
                     dtDiag = DiagBll.LoadIPDiagnosis(Request("IPNo"), Request("Pt_No"), Request("DoCode"))
                     If dtDiag.Rows.Count <= 0 Then
                         dtDiag = DiagBll.LoadOPDiagnosis(Request("Pt_No"), Request("DoCode"))
@@ -508,7 +507,7 @@ Partial Class EMR_DischargeDiagnosis
             Dim opipVal As String
             Dim _dateAdmit As DateTime
             Dim Moduleno As String
-            Dim dtPtNo As String
+            Dim strCallFrom As String
             Dim strComplaints As String
 
             Try
@@ -524,7 +523,7 @@ Partial Class EMR_DischargeDiagnosis
                 opipVal = ""
                 ipmastBll = New DischargeSummaryBLL
                 Moduleno = ""
-                dtPtNo = ""
+                strCallFrom = ""
                 strComplaints = ""
 
                 If Request("CallFrom") = "InsuranceDL" Or Request("CallFrom") = "EclaimDL" Then
@@ -633,14 +632,14 @@ Partial Class EMR_DischargeDiagnosis
                     End If
                     If Request("CallFrom") = "InsuranceDL" Or Request("CallFrom") = "EclaimDL" Then
                         Moduleno = Request("ModuleNo").ToString
-                        dtPtNo = Request("CallFrom").ToString
+                        strCallFrom = Request("CallFrom").ToString
                         strComplaints = txtComplaintsEntry.Value
                     End If
                     If dt Is Nothing Or dt.Rows.Count <= 0 Then
-                        msg = dDBll.SaveEditDischargeDiagnosis(MsDto, "", opipVal, Moduleno, dtPtNo, strComplaints, hdnChkSaveComplaints.Value)
+                        msg = dDBll.SaveEditDischargeDiagnosis(MsDto, "", opipVal, Moduleno, strCallFrom, strComplaints, hdnChkSaveComplaints.Value)
                     Else
                         MsDto.DSSlNo = dt.Rows(0).Item("DS_SLNO")
-                        msg = dDBll.SaveEditDischargeDiagnosis(MsDto, "E", opipVal, Moduleno, dtPtNo, strComplaints, hdnChkSaveComplaints.Value)
+                        msg = dDBll.SaveEditDischargeDiagnosis(MsDto, "E", opipVal, Moduleno, strCallFrom, strComplaints, hdnChkSaveComplaints.Value)
                     End If
                     If CBool(msg) Then
                         If Request("CallFrom") = "InsuranceDL" Or Request("CallFrom") = "EclaimDL" Then
@@ -681,8 +680,6 @@ Partial Class EMR_DischargeDiagnosis
                 If Not IsDBNull(_dt.Rows(0).Item("INC_DIAGMANDATORY")) Then
                     If _dt.Rows(0).Item("INC_DIAGMANDATORY").ToString = "Y" Then
                         For j As Integer = 0 To rptItemSelection.Items.Count - 1
-                            Dim _level As String
-                            _level = CType(rptItemSelection.Items(j).FindControl("cmbLevel"), HtmlControls.HtmlSelect).Value
                             If CType(rptItemSelection.Items(j).FindControl("cmbLevel"), HtmlControls.HtmlSelect).Value = "1" Then
                                 _blnPrinciple = True
                                 Return _blnPrinciple

@@ -57,10 +57,10 @@ Namespace Cylaza.Mediware.CAS.Core
         End Function
 
         ''' <summary>Creates (mode "") or edits (mode "E", MsDto.DSSlNo) the summary and replaces its diagnosis rows of the module,
-        ''' in one transaction. opipVal is who saved ("W" MRD, "I" insurance, "" doctor); dtPtNo is the module
-        ''' (the CallFrom value in the insurance modes, else ""), Moduleno its number. Returns "True" or "False".</summary>
+        ''' in one transaction. opipVal is who saved ("W" MRD, "I" insurance, "" doctor); CallFrom is the module
+        ''' (the page's CallFrom in the insurance modes, else ""), Moduleno its number. Returns "True" or "False".</summary>
         Public Function SaveEditDischargeDiagnosis(ByVal MsDto As DischargeDiagnosisMastDto, ByVal mode As String, ByVal opipVal As String, ByVal Moduleno As String,
-                                                   ByVal dtPtNo As String, ByVal complaints As String, ByVal saveComplaints As String) As String
+                                                   ByVal CallFrom As String, ByVal complaints As String, ByVal saveComplaints As String) As String
             Try
                 Using cn As NpgsqlConnection = DataAccess.Open(), tx As NpgsqlTransaction = cn.BeginTransaction()
                     Dim args() As Object = {"ds", MsDto.DSSlNo, "ip", MsDto.IPNO, "pt", MsDto.PT_NO, "do", MsDto.DO_CODE, "cv", MsDto.CvSlno, "tr", MsDto.TrSlno,
@@ -79,12 +79,12 @@ Namespace Cylaza.Mediware.CAS.Core
                     If saveComplaints = "1" Then
                         DataAccess.Command(cn, "UPDATE discharge_summaries SET complaints = @complaints WHERE ds_slno = @ds", args).ExecuteNonQuery()
                     End If
-                    DataAccess.Command(cn, "DELETE FROM discharge_diagnoses WHERE ds_slno = @ds AND module = COALESCE(@module, '')", "ds", args(1), "module", dtPtNo).ExecuteNonQuery()
+                    DataAccess.Command(cn, "DELETE FROM discharge_diagnoses WHERE ds_slno = @ds AND module = COALESCE(@module, '')", "ds", args(1), "module", CallFrom).ExecuteNonQuery()
                     For Each d As DischargeDiagnosisDto In MsDto.DischargeDiagList
                         DataAccess.Command(cn, "INSERT INTO discharge_diagnoses (ds_slno, module, icd_code, icd_version, icd_level, icd_type, dgcat_code, do_code, us_code, " &
                             "pa_code, datafrom, ip_no, pt_no, ddc_verify, ddc_verifyuscode, ddc_verifydate) VALUES (@ds, COALESCE(@module, ''), @icd, @version, " &
                             "NULLIF(@level, '')::int, NULLIF(@type, '')::int, @cat, @do, @us, NULLIF(@pa, ''), @from, @ip, @pt, COALESCE(@verify, 'N'), @vus, " &
-                            "NULLIF(@vdate, '0001-01-01'::timestamp))", "ds", args(1), "module", dtPtNo, "icd", d.ICD_CODE, "version", d.ICD_Version,
+                            "NULLIF(@vdate, '0001-01-01'::timestamp))", "ds", args(1), "module", CallFrom, "icd", d.ICD_CODE, "version", d.ICD_Version,
                             "level", d.level, "type", d.type, "cat", d.DGCAT_CODE, "do", d.DO_CODE, "us", d.US_CODE, "pa", d.PA_CODE, "from", d.DATAFROM,
                             "ip", d.IPNO, "pt", d.PT_NO, "verify", d.ICD_Verify, "vus", d.DDC_VERIFYUSCODE, "vdate", d.DDC_VERIFYDATE).ExecuteNonQuery()
                     Next
